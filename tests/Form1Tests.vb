@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-Imports Xunit
-
 Public Class Form1Tests
 
     ' The Open and Save dialogs answered so far, by their button, and the strings of each message box.
