@@ -1,6 +1,6 @@
 ''' <summary>
-''' Holds one aperture per input line in four parallel arrays that share an index: shape, width,
-''' height and D-code.
+''' Holds one aperture per input line of four or more characters in four parallel arrays that
+''' share an index: shape, width, height and D-code.
 ''' </summary>
 Public Class Form1
     Public shape() As String
@@ -24,49 +24,28 @@ Public Class Form1
         FileOpen(1, txtSourceFile.Text, OpenMode.Input)
 
         Dim i As Integer = 0
+        Erase shape, dimX, dimY, dcode
 
-        While Not EOF(1)
-            nib = Trim(LineInput(1))
+        Try
+            While Not EOF(1)
+                nib = Trim(LineInput(1))
+                If Len(nib) < 4 Then Continue While ' too short to hold a D-code
 
-            If Mid(nib, 1, 1) = UCase("D") Then ' Circle data
-                ReDim Preserve shape(i)
-                ReDim Preserve dimX(i)
-                ReDim Preserve dimY(i)
-                ReDim Preserve dcode(i)
-
-                shape(i) = "LINE"
-                dimX(i) = Val(Trim(Mid(nib, 5, 4)))
-                dimY(i) = 0
-
-                Dim d As String
-
-                ' The D-code is read from the line's end and never includes the last character. If
-                ' the fourth character from the end is "D", two digits follow it; otherwise three
-                ' are taken. Lines shorter than four characters make Mid throw.
-                If Mid(nib, Len(nib) - 3, 1) = "D" Then ' double digit mod
-                    d = Mid(nib, Len(nib) - 2, 2)
-                Else
-                    d = Mid(nib, Len(nib) - 3, 3)
-                End If
-
-                dcode(i) = Val(d)
-            Else
-                ' R lines skip this block and are filled in the RECT block below.
-                If Mid(nib, 1, 1) = UCase("R") Then
-                    'ignore its rotate data
-                Else
+                If Mid(nib, 1, 1) = UCase("D") Then ' Circle data
                     ReDim Preserve shape(i)
                     ReDim Preserve dimX(i)
                     ReDim Preserve dimY(i)
                     ReDim Preserve dcode(i)
 
-                    If UCase(Mid(nib, 1, 1)) = "C" Then shape(i) = "RND"
-                    If UCase(Mid(nib, 1, 1)) = "S" Then shape(i) = "SQR"
-                    dimX(i) = Val(Trim(Mid(nib, 7, 4)))
+                    shape(i) = "LINE"
+                    dimX(i) = Val(Trim(Mid(nib, 5, 4)))
                     dimY(i) = 0
 
                     Dim d As String
 
+                    ' The D-code is read from the line's end and never includes the last character. If
+                    ' the fourth character from the end is "D", two digits follow it; otherwise three
+                    ' are taken.
                     If Mid(nib, Len(nib) - 3, 1) = "D" Then ' double digit mod
                         d = Mid(nib, Len(nib) - 2, 2)
                     Else
@@ -74,38 +53,63 @@ Public Class Form1
                     End If
 
                     dcode(i) = Val(d)
-                End If
-
-                If Mid(nib, 1, 1) = UCase("R") Then
-                    ReDim Preserve shape(i)
-                    ReDim Preserve dimX(i)
-                    ReDim Preserve dimY(i)
-                    ReDim Preserve dcode(i)
-
-                    shape(i) = "RECT"
-                    dimX(i) = Val(Trim(Mid(nib, 5, 6)))
-                    dimY(i) = Val(Trim(Mid(nib, 11, 4)))
-
-                    Dim d As String
-
-                    If Mid(nib, Len(nib) - 3, 1) = "D" Then ' double digit mod
-                        d = Mid(nib, Len(nib) - 2, 2)
+                Else
+                    ' R lines skip this block and are filled in the RECT block below.
+                    If Mid(nib, 1, 1) = UCase("R") Then
+                        'ignore its rotate data
                     Else
-                        d = Mid(nib, Len(nib) - 3, 3)
+                        ReDim Preserve shape(i)
+                        ReDim Preserve dimX(i)
+                        ReDim Preserve dimY(i)
+                        ReDim Preserve dcode(i)
+
+                        If UCase(Mid(nib, 1, 1)) = "C" Then shape(i) = "RND"
+                        If UCase(Mid(nib, 1, 1)) = "S" Then shape(i) = "SQR"
+                        dimX(i) = Val(Trim(Mid(nib, 7, 4)))
+                        dimY(i) = 0
+
+                        Dim d As String
+
+                        If Mid(nib, Len(nib) - 3, 1) = "D" Then ' double digit mod
+                            d = Mid(nib, Len(nib) - 2, 2)
+                        Else
+                            d = Mid(nib, Len(nib) - 3, 3)
+                        End If
+
+                        dcode(i) = Val(d)
                     End If
 
-                    dcode(i) = Val(d)
+                    If Mid(nib, 1, 1) = UCase("R") Then
+                        ReDim Preserve shape(i)
+                        ReDim Preserve dimX(i)
+                        ReDim Preserve dimY(i)
+                        ReDim Preserve dcode(i)
+
+                        shape(i) = "RECT"
+                        dimX(i) = Val(Trim(Mid(nib, 5, 6)))
+                        dimY(i) = Val(Trim(Mid(nib, 11, 4)))
+
+                        Dim d As String
+
+                        If Mid(nib, Len(nib) - 3, 1) = "D" Then ' double digit mod
+                            d = Mid(nib, Len(nib) - 2, 2)
+                        Else
+                            d = Mid(nib, Len(nib) - 3, 3)
+                        End If
+
+                        dcode(i) = Val(d)
+                    End If
                 End If
-            End If
 
-            ' Incremented for every line, so each array index matches the line's position in the
-            ' file.
-            i = i + 1
-        End While
+                ' Incremented for every line kept, so each array index matches the line's position
+                ' among the kept lines.
+                i = i + 1
+            End While
+        Finally
+            FileClose(1)
+        End Try
 
-        FileClose(1)
-
-        ' Fewer than two entries, or a second line that set no shape, is rejected.
+        ' Fewer than two entries, or a second kept line that set no shape, is rejected.
         If shape Is Nothing OrElse UBound(shape) < 1 OrElse shape(1) = "" Then
             MsgBox("Invalid file type")
         Else

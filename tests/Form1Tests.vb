@@ -18,7 +18,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub ConvertsNibFileIntoReport()
         Dim nib = Path.GetTempFileName(), report = nib & ".txt"
-        File.WriteAllLines(nib, {"D   12  D10X", "C     25     D11X", "S     30    D102X", "R   40.5  20    D12X"})
+        File.WriteAllLines(nib, {"D   12  D10X", "C     25     D11X", "S     30    D102X", "R   40.5  20    D12X", ""})
         ClickSource(nib, report)
         Assert.Equal({"Open", "Save"}, seen)
         Assert.Equal({"Photo-Plotter Apertures Report", "==============================",
